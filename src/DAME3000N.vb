@@ -290,7 +290,7 @@ Module DAME3000N
     '/*释放设备*/
     Public Declare Function DAME3000N_ReleaseDevice Lib "DAME3000N_32.dll" (ByVal hDevice As Integer) As Boolean
     '/*获取设备版本信息*/
-    Public Declare Function DAME3000N_GetDeviceVersion Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal szVersion As String) As Boolean
+    Public Declare Function DAME3000N_GetDeviceVersion Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef szVersion As Byte) As Boolean
     '/*获取设备的IP/MAC/子网掩码等信息*/
     Public Declare Function DAME3000N_GetNetworkConfig Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef pNetInfo As DEVICE_NET_INFO) As Boolean
     '/*设置设备的IP/MAC/子网掩码等信息*/

@@ -25,9 +25,10 @@ Module Module1
 
     Dim chIPList(4095) As Byte
 
-    Public Sub Main()
+    Public Sub Main(ByVal args() As String)
 
         chIP = "192.168.1.55"
+        If args.Length > 0 Then chIP = args(0)
         lPort = 502
 
         hDevice = DAME3000N_CreateDevice(chIP, lPort, 100, 100)
