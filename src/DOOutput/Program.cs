@@ -390,7 +390,7 @@ namespace Sys
                                     Inver_width[i] = valueHigth;
                                     Posi_width[i] = valueLength;
                                 }
-                                if (DAME3000N.DAME3000N_DOSetPulseWidth(p, Inver_width, Posi_width, eDAME3000N_PROPERTY.DAME3000N_DO_CHL_0, chn) == 0)
+                                if (DAME3000N.DAME3000N_DOSetPulseWidth(p, Inver_width, Posi_width, eDAME3000N_PROPERTY.DAME3000N_DO_CHL_0, chn - 1) == 0)
                                 {
                                     // If the pulse width call returns 0, Main exits without a
                                     // message and without releasing the device.
