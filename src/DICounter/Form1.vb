@@ -112,6 +112,7 @@ Public Class Form1
         Dim value(0) As Int64
         ''''读取计数值
         If DAME3000N.DAME3000N_DIGetCNTorFreqValue(g_hDevice, value(0), 0, 0) = False Then
+            Timer1.Enabled = False
             MessageBox.Show("读取计数值失败")
             Return
         End If
