@@ -305,7 +305,7 @@ Module DAME3000N
     '/*恢复出厂设置(初始化)*/
     Public Declare Function DAME3000N_DeviceFacDefault Lib "DAME3000N_32.dll" (ByVal hDevice As Integer) As Boolean
     '/*获取最后一次错误信息*/
-    Public Declare Function DAME3000N_GetLastErrorCode Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal lStsCode As Integer) As Boolean
+    Public Declare Function DAME3000N_GetLastErrorCode Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef lStsCode As Integer) As Boolean
 
 #Region "ADD 09.09"
     '/*AI参数设置*/
@@ -337,7 +337,7 @@ Module DAME3000N
     ''' The _Avg variants take no channel arguments and fill one value selected by lTypeChoose.
     ''' </summary>
     Public Declare Function DAME3000N_AIReadHistData_Avg Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef wAIHistAverValue As UInt16, ByVal lTypeChoose As Integer) As Boolean
-    Public Declare Function DAME3000N_AIReadHistData_Ex Lib "DAME3000_32.dll" (ByVal hDevice As Integer, ByRef lHistData As UInt16, ByVal lDataType As Integer, ByVal lFirstChannel As Integer, ByVal lLastChannel As Integer) As Boolean
+    Public Declare Function DAME3000N_AIReadHistData_Ex Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef lHistData As UInt16, ByVal lDataType As Integer, ByVal lFirstChannel As Integer, ByVal lLastChannel As Integer) As Boolean
 
     '/*设置范围数据，读取范围数据。目前只支持一个通道*/
     Public Declare Function DAME3000N_AISetRange Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef lAIMode As Integer, ByVal lFirstChannel As Integer, ByVal lLastChannel As Integer) As Boolean
@@ -414,7 +414,7 @@ Module DAME3000N
     '/*AO模块功能函数*/
     Public Declare Function DAME3000N_AOReadData Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef lpDAValue As Integer, ByVal lChannel As Integer) As Boolean
     '/*直接写入AO模块*/
-    Public Declare Function DAME3000N_AOWriteData Lib "DAME3000_32.dll" (ByVal hDevice As Integer, ByVal lDAData As Integer, ByVal lChannel As Integer) As Boolean
+    Public Declare Function DAME3000N_AOWriteData Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal lDAData As Integer, ByVal lChannel As Integer) As Boolean
     '/*获取AO范围，lChannel 输入范围不可用于获取所有通道的位*/
     Public Declare Function DAME3000N_AOGetRange Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef lpRange As Integer, ByVal lChannel As Integer) As Boolean
     '/*设置AO范围, 如果设置的范围 和以前范围不例样，则输出值将会丢失*/
@@ -614,7 +614,7 @@ Module DAME3000N
     Public Declare Function DAME3000N_GetIPMACFilter Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef lFilterType As UInt16, ByRef lIPEnableNum As UInt16, ByRef lMACEnableNum As UInt16, ByRef bIPData As Byte, ByRef bMACData As Byte) As Boolean
     '/*IP Filter - IP collision(IP主动发送IP)，IP冲突自动检测功能*/
     Public Declare Function DAME3000N_SetSendToIP Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal lEnableNum As UInt16, ByRef bIPData As Byte, ByRef lTime As UInt16) As Boolean
-    Public Declare Function DAME3000N_GetSendToIP Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal pEnableNum As UInt16, ByRef bIPData As Byte, ByRef pTime As UInt16) As Boolean
+    Public Declare Function DAME3000N_GetSendToIP Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef pEnableNum As UInt16, ByRef bIPData As Byte, ByRef pTime As UInt16) As Boolean
     '/*密码操作  lOptionType: 00 校验密码*/
     Public Declare Function DAME3000N_PasswordOperation Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal lOptionType As UInt16, ByRef bOldPassword As Byte, ByRef bNewPassword As Byte) As Boolean
 
@@ -636,9 +636,9 @@ Module DAME3000N
     Public Declare Function DAME3000N_GetWatchdogTimeout Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef lTimeOutVal As Integer) As Boolean
     '/* 看门狗功能 - 使用以上函数前，要先调用DAME3000N_SetTCPConnectControl打开连接*/
     '/*写设备串口*/
-    Public Declare Function DAME3000N_WriteDeviceChar Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef szwriteBuffer As Char, ByVal llength As Integer) As Boolean
+    Public Declare Function DAME3000N_WriteDeviceChar Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef szwriteBuffer As Byte, ByVal llength As Integer) As Boolean
     '/*读设备串口*/
-    Public Declare Function DAME3000N_ReadDeviceChar Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef szreadBuffer As Char, ByVal llength As Integer) As Boolean
+    Public Declare Function DAME3000N_ReadDeviceChar Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByRef szreadBuffer As Byte, ByVal llength As Integer) As Boolean
 
 #End Region
 #End Region
@@ -658,7 +658,7 @@ Module DAME3000N
     '***  status        0 确保主机被设定为强制断电状态0xFF00 令主机继电器接通;00 令主机继电器断电.
     Public Declare Function WriteCoil Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal addr As Integer, ByVal status As Byte) As Boolean
     '***  val            0 写到主机保持可读写的寄存器缓冲区值;0x00FF 写到主机保持只写的寄存器缓冲区值,位掩码：0x00FF的那些bits被写到主机寄存器缓冲区,但保留已存在其余位值.
-    Public Declare Function WriteSingleReg Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal addr As Integer, ByVal val As Byte) As Boolean
+    Public Declare Function WriteSingleReg Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal addr As Integer, ByVal val As UInt16) As Boolean
     ''' <summary>
     ''' The same two-bytes-per-register sizing applies to buf when writing.
     ''' </summary>
