@@ -40,6 +40,7 @@ Module Module1
 
         If DAME3000N_GetDeviceVersion(hDevice, bVersion(0)) = False Then
             Console.WriteLine("DAME3000_GetDeviceVersion fail ")
+            DAME3000N_ReleaseDevice(hDevice)
             Return
         End If
         str = ""
@@ -53,6 +54,7 @@ Module Module1
 
         If DAME3000N_GetNetworkConfig(hDevice, DeviceInfo) = False Then
             Console.WriteLine("Get Network Config fail ")
+            DAME3000N_ReleaseDevice(hDevice)
             Return
         End If
 
