@@ -28,7 +28,7 @@ namespace Sys
             byte[] p_cpMACAddr = new byte[20];
             Int32 Num = 0;
 
-            Int32 chn, ChannelSel;
+            Int32 chn, ModeSel;
 
             byte[] cpVSN = new byte[256];//版本信息
             // The search listens on UDP port 5001, which is the same port printed below. Num is
@@ -191,16 +191,16 @@ namespace Sys
                         // The input is parsed as hexadecimal, so "1" to "4" give the same values
                         // as in decimal. Text that is not hex throws FormatException and ends the
                         // program.
-                        ChannelSel = Convert.ToInt32(Console.ReadLine(), 16);
+                        ModeSel = Convert.ToInt32(Console.ReadLine(), 16);
 
                         for (int i = 0; i < chn; i++)
                         {
                             // The same mode is written to every channel. Per-channel modes are not
                             // supported by this loop.
-                            Mode[i] = ChannelSel;
+                            Mode[i] = ModeSel;
                         }
 
-                        if (ChannelSel == (int)eDO_OUTPUT_MODE.DIRECT_OUTPUT)//直接输出模式
+                        if (ModeSel == (int)eDO_OUTPUT_MODE.DIRECT_OUTPUT)//直接输出模式
                         {
                             if (DAME3000N.DAME3000N_DOSetMode(p, Mode, eDAME3000N_PROPERTY.DAME3000N_DO_CHL_0, chn - 1) != 0)
                             {
@@ -245,7 +245,7 @@ namespace Sys
                             }
                         }
 
-                        else if (ChannelSel == (int)eDO_OUTPUT_MODE.IMPLY_LOW__TO_HIGH_OUTPUT)//低到高延时输出
+                        else if (ModeSel == (int)eDO_OUTPUT_MODE.IMPLY_LOW__TO_HIGH_OUTPUT)//低到高延时输出
                         {
                             if (DAME3000N.DAME3000N_DOSetMode(p, Mode, eDAME3000N_PROPERTY.DAME3000N_DO_CHL_0, chn - 1) != 0)
                             {
@@ -304,7 +304,7 @@ namespace Sys
                                 return;
                             }
                         }
-                        else if (ChannelSel == (int)eDO_OUTPUT_MODE.HIGH_TO_LOW_DELAY_OUTPUT)
+                        else if (ModeSel == (int)eDO_OUTPUT_MODE.HIGH_TO_LOW_DELAY_OUTPUT)
                         {
                             if (DAME3000N.DAME3000N_DOSetMode(p, Mode, eDAME3000N_PROPERTY.DAME3000N_DO_CHL_0, chn - 1) != 0)
                             {
@@ -371,24 +371,24 @@ namespace Sys
                             }
                         }
 
-                        else if (ChannelSel == (int)eDO_OUTPUT_MODE.LOW_OUTPUT_PULSE || ChannelSel == (int)eDO_OUTPUT_MODE.HIGH_OUTPUT_PULSE)//脉冲输出
+                        else if (ModeSel == (int)eDO_OUTPUT_MODE.LOW_OUTPUT_PULSE || ModeSel == (int)eDO_OUTPUT_MODE.HIGH_OUTPUT_PULSE)//脉冲输出
                         {
                             if (DAME3000N.DAME3000N_DOSetMode(p, Mode, eDAME3000N_PROPERTY.DAME3000N_DO_CHL_0, chn - 1) != 0)
                             {
                                 uint[] Inver_width = new uint[chn];
                                 uint[] Posi_width = new uint[chn];
                                 Console.WriteLine("请输入脉冲输出低电平宽度");
-                                uint valueHigth = Convert.ToUInt32(Console.ReadLine());
+                                uint valueLow = Convert.ToUInt32(Console.ReadLine());
 
                                 Console.WriteLine("请输入脉冲输出高电平宽度");
-                                uint valueLength = Convert.ToUInt32(Console.ReadLine());
+                                uint valueHigh = Convert.ToUInt32(Console.ReadLine());
                                 //设置方波输出模式长度
                                 for (int i = 0; i < chn; i++)
                                 {
                                     // The first prompt's value fills Inver_width and the second
                                     // fills Posi_width, in that order.
-                                    Inver_width[i] = valueHigth;
-                                    Posi_width[i] = valueLength;
+                                    Inver_width[i] = valueLow;
+                                    Posi_width[i] = valueHigh;
                                 }
                                 if (DAME3000N.DAME3000N_DOSetPulseWidth(p, Inver_width, Posi_width, eDAME3000N_PROPERTY.DAME3000N_DO_CHL_0, chn - 1) == 0)
                                 {
