@@ -13,7 +13,7 @@ namespace Sys
     public enum eDO_OUTPUT_MODE
     {
         DIRECT_OUTPUT = 1,
-        IMPLY_LOW__TO_HIGH_OUTPUT = 2,
+        LOW_TO_HIGH_DELAY_OUTPUT = 2,
         HIGH_TO_LOW_DELAY_OUTPUT = 3,
         LOW_OUTPUT_PULSE = 4,
         HIGH_OUTPUT_PULSE = 5

@@ -245,7 +245,7 @@ namespace Sys
                             }
                         }
 
-                        else if (ModeSel == (int)eDO_OUTPUT_MODE.IMPLY_LOW__TO_HIGH_OUTPUT)//低到高延时输出
+                        else if (ModeSel == (int)eDO_OUTPUT_MODE.LOW_TO_HIGH_DELAY_OUTPUT)//低到高延时输出
                         {
                             if (DAME3000N.DAME3000N_DOSetMode(p, Mode, eDAME3000N_PROPERTY.DAME3000N_DO_CHL_0, chn - 1) != 0)
                             {
