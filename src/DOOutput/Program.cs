@@ -122,11 +122,7 @@ namespace Sys
                     // the gateway at 32 to 47 and the MAC at 48 to 67. If the struct's field order
                     // or sizes change, these reads return the wrong text.
                     sbyte* pDev = (sbyte*)&dev;
-                    Int32 size = sizeof(DAME3000N._DEVICE_NET_INFO);
                     DAME3000N.DAME3000N_GetNetworkConfig(p, ref dev);
-                    // The pointer is taken again after the native call has filled dev, so the
-                    // reads below see the returned data.
-                    pDev = (sbyte*)&dev;
 
                     //通过pDev[number]获取对应的参数
                     for (int z = 0; z < 16; z++)
@@ -142,14 +138,10 @@ namespace Sys
                         cpMACAddr[n] = Convert.ToChar(pDev[n + 48]);
                     }
                     
-                    String iip = new string(IPAddr);
-                    Console.WriteLine("IP地址为:{0}",iip);
-                    String mask = new string(NetMask);
-                    Console.WriteLine("子网掩码为:{0}", mask);
-                    String way = new string(Gateway);
-                    Console.WriteLine("网关为:{0}", way);
-                    String mac = new string(cpMACAddr);
-                    Console.WriteLine("MAC地址为:{0}", mac);
+                    Console.WriteLine("IP地址为:{0}", new string(IPAddr));
+                    Console.WriteLine("子网掩码为:{0}", new string(NetMask));
+                    Console.WriteLine("网关为:{0}", new string(Gateway));
+                    Console.WriteLine("MAC地址为:{0}", new string(cpMACAddr));
                     Console.WriteLine("TCP端口为" + dev.lTCPPort);
                     Console.WriteLine("HTTP端口为" + dev.lHTTPPort);
                     Console.WriteLine("UDP端口为" + dev.lUDPPort);
