@@ -50,7 +50,7 @@ Public Class Form1
         If g_hDevice = -1 Then
         End If
         ''''设置计数器模式
-        mode = 4
+        mode = DAME3000N.DAME3000N_DIMODE_CNT
         ' Mode, initial value and start are sent in this order; any failure returns with the timer
         ' off and the buttons unchanged.
         If DAME3000N.DAME3000N_DISetMode(g_hDevice, mode, 0, 0) = False Then
