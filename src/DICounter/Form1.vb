@@ -63,7 +63,7 @@ Public Class Form1
             Return
         End If
         ''''开始计数
-        If DAME3000N.DAME3000N_DISetStartCNT(g_hDevice, CByte(1), 0, 0) = False Then
+        If DAME3000N.DAME3000N_DISetStartCNT(g_hDevice, 1, 0, 0) = False Then
             MessageBox.Show("开始计数失败")
             Return
         End If
@@ -79,10 +79,8 @@ Public Class Form1
 
     Private Sub Button_End_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_End.Click
         Timer1.Enabled = False
-        Dim StopCNTMode As [Byte]
-        StopCNTMode = 0
         ''''停止计数
-        If DAME3000N.DAME3000N_DISetStartCNT(g_hDevice, (StopCNTMode), 0, 0) = False Then
+        If DAME3000N.DAME3000N_DISetStartCNT(g_hDevice, 0, 0, 0) = False Then
             MessageBox.Show("停止计数失败")
             Return
         End If
