@@ -646,7 +646,7 @@ Module DAME3000N
     '/*在下述函数参数定义略，只读给出少数而一在高级语言调用时需要注意的参数*/
     '/*逻辑量组操作*/
     '/*读取操作*/
-    Public Declare Function ReadCoils Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal addr As Integer, ByVal len As Integer, ByRef bNewPassword As Byte) As Boolean
+    Public Declare Function ReadCoils Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal addr As Integer, ByVal len As Integer, ByRef bCoilState As Byte) As Boolean
     Public Declare Function ReadDiscretes Lib "DAME3000N_32.dll" (ByVal hDevice As Integer, ByVal addr As Integer, ByVal len As Integer, ByRef bDIState As Byte) As Boolean
     ''' <summary>
     ''' Modbus holding and input registers are 16 bits wide, so a Byte buffer needs two bytes per
